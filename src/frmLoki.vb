@@ -1,0 +1,43 @@
+Public Class frmLoki
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+
+    End Sub
+
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        Me.Dispose()
+    End Sub
+
+
+    Private Sub btnTyhjennä_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTyhjennä.Click
+        Dim vastaus As DialogResult
+        vastaus = MessageBox.Show("Haluatko varmasti tyhjentää Virhe-tiedoston: " & _LokiPath & "EdiSend_virheet.log" & vbCrLf & _
+                      "Tiedosto tallennetaan nimelle: " & _LokiPath & "EdiSend_virheet_" & Format(Now, "yyyyMMdd") & ".log", _
+                      "Vahvista tyhjennys", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
+        ' 6 is the value of DialogResult.Yes, so only Yes empties the log.
+        If vastaus = 6 Then ' yes pressed
+            Try
+                ' Copy before deleting so the contents survive in the dated file.
+                FileCopy(_LokiPath & "EdiSend_virheet.log", _LokiPath & "EdiSend_virheet_" & Format(Now, "yyyyMMdd") & ".log")
+                Kill(_LokiPath & "EdiSend_virheet.log")
+                Dim tiedostoNumero As Integer
+                tiedostoNumero = FreeFile()
+                ' Opening in Append mode recreates the deleted log as an empty file.
+                FileOpen(tiedostoNumero, _LokiPath & "EdiSend_virheet.log", OpenMode.Append, OpenAccess.Write, OpenShare.Shared)
+                FileClose(tiedostoNumero)
+            Catch ex As System.IO.IOException
+            End Try
+            ' Runs even after an IOException, so the window may be empty while the file is not.
+            txtLoki.Text = ""
+        Else
+        End If
+
+    End Sub
+
+End Class
