@@ -44,10 +44,10 @@ Public Class frmAsetukset
             _Filter = dsAsetukset.Tables(0).Rows(0)("Filter")
             _Ajastus = dsAsetukset.Tables(0).Rows(0)("Ajastus")
 
-            If Right(_INPath, 1) <> "\" Then _INPath = _INPath & "\"
-            If Right(_OKPath, 1) <> "\" Then _OKPath = _OKPath & "\"
-            If Right(_ErrorPath, 1) <> "\" Then _ErrorPath = _ErrorPath & "\"
-            If Right(_LokiPath, 1) <> "\" Then _LokiPath = _LokiPath & "\"
+            If Strings.Right(_INPath, 1) <> "\" Then _INPath = _INPath & "\"
+            If Strings.Right(_OKPath, 1) <> "\" Then _OKPath = _OKPath & "\"
+            If Strings.Right(_ErrorPath, 1) <> "\" Then _ErrorPath = _ErrorPath & "\"
+            If Strings.Right(_LokiPath, 1) <> "\" Then _LokiPath = _LokiPath & "\"
 
             txtURL.Text = _URL
             txtKTunnus.Text = _KTunnus
@@ -85,10 +85,10 @@ Public Class frmAsetukset
             _Filter = txtFilter.Text
             _Ajastus = txtAjastus.Text
 
-            If Right(_INPath, 1) <> "\" Then _INPath = _INPath & "\"
-            If Right(_OKPath, 1) <> "\" Then _OKPath = _OKPath & "\"
-            If Right(_ErrorPath, 1) <> "\" Then _ErrorPath = _ErrorPath & "\"
-            If Right(_LokiPath, 1) <> "\" Then _LokiPath = _LokiPath & "\"
+            If Strings.Right(_INPath, 1) <> "\" Then _INPath = _INPath & "\"
+            If Strings.Right(_OKPath, 1) <> "\" Then _OKPath = _OKPath & "\"
+            If Strings.Right(_ErrorPath, 1) <> "\" Then _ErrorPath = _ErrorPath & "\"
+            If Strings.Right(_LokiPath, 1) <> "\" Then _LokiPath = _LokiPath & "\"
 
             dsAsetukset.Tables(0).Rows(0)("URL") = _URL
             dsAsetukset.Tables(0).Rows(0)("KTunnus") = _KTunnus
