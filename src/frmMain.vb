@@ -112,7 +112,7 @@ Public Class frmMain
 
     Private Function UploadFilesToRemoteUrl(ByVal url As String, ByVal INfile As String) As Boolean
         Dim boundaryString1 As String = "-------------------------" & DateTime.Now.Ticks.ToString("x")
-        Dim boundaryString2 As String = "---------------------------" & DateTime.Now.Ticks.ToString("x")
+        Dim boundaryString2 As String = "--" & boundaryString1
 
         ' Starts with CRLF because the preceding field value does not end in one.
         Dim boundaryRequest As Byte() = System.Text.Encoding.ASCII.GetBytes(vbCrLf & boundaryString2 & vbCrLf)
