@@ -14,6 +14,8 @@ Public Class frmAsetukset
 
     Private Sub btnKumoa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKumoa.Click
         tt.Dispose()
+        ' Close ends ShowDialog first: disposing alone leaves the main window disabled under Mono.
+        Me.Close()
         Me.Dispose()
     End Sub
 
@@ -115,7 +117,7 @@ Public Class frmAsetukset
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
         vieAsetukset()
-        If vientiOK Then Me.Dispose()
+        If vientiOK Then Me.Close() : Me.Dispose()
     End Sub
 
     Private Sub btnBrowseIN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowseIN.Click

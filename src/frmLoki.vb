@@ -11,6 +11,8 @@ Public Class frmLoki
     End Sub
 
     Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        ' Close ends ShowDialog first: disposing alone leaves the main window disabled under Mono.
+        Me.Close()
         Me.Dispose()
     End Sub
 
