@@ -26,11 +26,12 @@ Module EasyEdiService
         End If
         Dim vastaus As String
         Try
+            Dim tiedosto As IFormFile = lomake.Files("tiedosto")
             ' The sender names the file by its full local path.
-            Dim nimi As String = lomake.Files("tiedosto").FileName
+            Dim nimi As String = tiedosto.FileName
             nimi = nimi.Substring(nimi.LastIndexOfAny({"\"c, "/"c}) + 1)
             Using kohde As FileStream = File.Create(Path.Combine(Kansio, nimi))
-                Await lomake.Files("tiedosto").CopyToAsync(kohde)
+                Await tiedosto.CopyToAsync(kohde)
             End Using
             vastaus = "Tiedosto " & nimi & " vastaanotettu"
         Catch ex As Exception
