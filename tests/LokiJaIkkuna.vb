@@ -77,6 +77,7 @@ Public Class LokiJaIkkuna
             Assert.False(frm.TimerIN.Enabled)
             Assert.True(frm.IsDisposed)
         End Using
+        ' Takes the quit message that Application.Exit leaves, so that the next test's loops run.
         Application.DoEvents()
     End Sub
 
@@ -92,6 +93,7 @@ Public Class LokiJaIkkuna
             frm.btnSulje.PerformClick()
             Assert.True(frm.IsDisposed)
         End Using
+        ' Takes the quit message that Application.Exit leaves, so that the next test's loops run.
         Application.DoEvents()
     End Sub
 End Class
