@@ -87,7 +87,8 @@ Public Class frmMain
                     End If
                     ErrorOsui = True
                 Else 'OK kansio
-                    If _INPath <> _ErrorPath Then
+                    ' If the input and OK folders are the same, the file is left in place.
+                    If _INPath <> _OKPath Then
                         FileCopy(_INPath + tiedostoNimi, _OKPath + tiedostoNimi)
                         Kill(_INPath + tiedostoNimi)
 

@@ -78,6 +78,21 @@ Public Class Siirto
             End Using
             Assert.True(File.Exists(kansio & "Error\tilaus-3.txt"))
             Assert.Contains("(500)", File.ReadAllText(kansio & "Loki\EdiSend_virheet.log"))
+
+            ' The input folder is also the error folder, then also the OK folder.
+            _URL = Palvelu.Osoite & "/EasyEdi"
+            _ErrorPath = _INPath
+            File.WriteAllText(kansio & "IN\tilaus-4.txt", "E")
+            Vastaa(DialogResult.Yes)
+            frm.btnSiirrä.PerformClick()
+            Assert.True(File.Exists(kansio & "OK\tilaus-4.txt"))
+            _ErrorPath = kansio & "Error\"
+            _OKPath = _INPath
+            File.WriteAllText(kansio & "IN\tilaus-5.txt", "F")
+            Vastaa(DialogResult.Yes)
+            frm.btnSiirrä.PerformClick()
+            Assert.Equal("F", File.ReadAllText(kansio & "IN\tilaus-5.txt"))
+            Assert.Equal("Ei virheitä", frm.lblStatus.Text)
         End Using
     End Sub
 
