@@ -100,6 +100,7 @@ Public Class frmMain
             End While
         Catch ex As Exception
             ' Any exception ends the loop, so files not yet reached stay in the input folder.
+            writeLog(_INPath + tiedostoNimi, ex.Message)
             ErrorOsui = True
         End Try
         If ErrorOsui Then
@@ -183,23 +184,23 @@ Public Class frmMain
         '
         loader.ContentLength = PakkelistaStream.Length
 
-        Dim LoaderStream As System.IO.Stream = loader.GetRequestStream()
-
-        PakkelistaStream.Position = 0
-        ' VB array bounds are inclusive, so Length - 1 gives exactly Length bytes.
-        Dim arrB(PakkelistaStream.Length - 1) As Byte
-        PakkelistaStream.Read(arrB, 0, arrB.Length)
-        PakkelistaStream.Close()
-
-        LoaderStream.Write(arrB, 0, arrB.Length)
-        LoaderStream.Close()
-
         'lähetä
         Dim myWebResponse As Net.WebResponse
         Dim rdr As System.IO.StreamReader
         Dim sResult As String
         Dim response_stream As System.IO.Stream
         Try
+            Dim LoaderStream As System.IO.Stream = loader.GetRequestStream()
+
+            PakkelistaStream.Position = 0
+            ' VB array bounds are inclusive, so Length - 1 gives exactly Length bytes.
+            Dim arrB(PakkelistaStream.Length - 1) As Byte
+            PakkelistaStream.Read(arrB, 0, arrB.Length)
+            PakkelistaStream.Close()
+
+            LoaderStream.Write(arrB, 0, arrB.Length)
+            LoaderStream.Close()
+
             myWebResponse = loader.GetResponse()
             response_stream = myWebResponse.GetResponseStream()
             rdr = New IO.StreamReader(response_stream, True)
