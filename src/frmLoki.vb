@@ -25,18 +25,19 @@ Public Class frmLoki
         ' 6 is the value of DialogResult.Yes, so only Yes empties the log.
         If vastaus = 6 Then ' yes pressed
             Try
-                ' Copy before deleting so the contents survive in the dated file.
-                FileCopy(_LokiPath & "EdiSend_virheet.log", _LokiPath & "EdiSend_virheet_" & Format(Now, "yyyyMMdd") & ".log")
+                ' Appended to the dated file before deleting, so the contents survive there, with those
+                ' of an earlier emptying on the same day.
+                My.Computer.FileSystem.WriteAllBytes(_LokiPath & "EdiSend_virheet_" & Format(Now, "yyyyMMdd") & ".log", My.Computer.FileSystem.ReadAllBytes(_LokiPath & "EdiSend_virheet.log"), True)
                 Kill(_LokiPath & "EdiSend_virheet.log")
                 Dim tiedostoNumero As Integer
                 tiedostoNumero = FreeFile()
                 ' Opening in Append mode recreates the deleted log as an empty file.
                 FileOpen(tiedostoNumero, _LokiPath & "EdiSend_virheet.log", OpenMode.Append, OpenAccess.Write, OpenShare.Shared)
                 FileClose(tiedostoNumero)
+                txtLoki.Text = ""
             Catch ex As System.IO.IOException
+                MessageBox.Show(ex.Message)
             End Try
-            ' Runs even after an IOException, so the window may be empty while the file is not.
-            txtLoki.Text = ""
         Else
         End If
 
