@@ -19,6 +19,10 @@ Public Class frmAsetukset
         Me.Dispose()
     End Sub
 
+    Private Sub frmAsetukset_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        tt.Dispose()
+    End Sub
+
     Private Sub frmAsetukset_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         tt.InitialDelay = 10
         tt.AutoPopDelay = 10000
