@@ -13,7 +13,6 @@ Public Class frmAsetukset
     Dim vientiOK As Boolean = False
 
     Private Sub btnKumoa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnKumoa.Click
-        tt.Dispose()
         ' Close ends ShowDialog first: disposing alone leaves the main window disabled under Mono.
         Me.Close()
         Me.Dispose()
