@@ -22,8 +22,7 @@ Public Class frmLoki
         vastaus = MessageBox.Show("Haluatko varmasti tyhjentää Virhe-tiedoston: " & _LokiPath & "EdiSend_virheet.log" & vbCrLf & _
                       "Tiedosto tallennetaan nimelle: " & _LokiPath & "EdiSend_virheet_" & Format(Now, "yyyyMMdd") & ".log", _
                       "Vahvista tyhjennys", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-        ' 6 is the value of DialogResult.Yes, so only Yes empties the log.
-        If vastaus = 6 Then ' yes pressed
+        If vastaus = DialogResult.Yes Then
             Try
                 ' Appended to the dated file before deleting, so the contents survive there, with those
                 ' of an earlier emptying on the same day.
@@ -38,7 +37,6 @@ Public Class frmLoki
             Catch ex As System.IO.IOException
                 MessageBox.Show(ex.Message)
             End Try
-        Else
         End If
 
     End Sub
