@@ -108,7 +108,7 @@ Public Class frmAsetukset
             dsAsetukset.WriteXml(Asetusfile)
 
             file = FreeFile()
-            FileOpen(file, _LokiPath & "EdiSend_virheet.log", OpenMode.Append, OpenAccess.Write, OpenShare.Shared)
+            FileOpen(file, _LokiPath & _Lokitiedosto, OpenMode.Append, OpenAccess.Write, OpenShare.Shared)
             FileClose(file)
 
             vientiOK = True

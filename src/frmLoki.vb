@@ -19,19 +19,19 @@ Public Class frmLoki
 
     Private Sub btnTyhjennä_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTyhjennä.Click
         Dim vastaus As DialogResult
-        vastaus = MessageBox.Show("Haluatko varmasti tyhjentää Virhe-tiedoston: " & _LokiPath & "EdiSend_virheet.log" & vbCrLf & _
+        vastaus = MessageBox.Show("Haluatko varmasti tyhjentää Virhe-tiedoston: " & _LokiPath & _Lokitiedosto & vbCrLf & _
                       "Tiedosto tallennetaan nimelle: " & _LokiPath & "EdiSend_virheet_" & Format(Now, "yyyyMMdd") & ".log", _
                       "Vahvista tyhjennys", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If vastaus = DialogResult.Yes Then
             Try
                 ' Appended to the dated file before deleting, so the contents survive there, with those
                 ' of an earlier emptying on the same day.
-                My.Computer.FileSystem.WriteAllBytes(_LokiPath & "EdiSend_virheet_" & Format(Now, "yyyyMMdd") & ".log", My.Computer.FileSystem.ReadAllBytes(_LokiPath & "EdiSend_virheet.log"), True)
-                Kill(_LokiPath & "EdiSend_virheet.log")
+                My.Computer.FileSystem.WriteAllBytes(_LokiPath & "EdiSend_virheet_" & Format(Now, "yyyyMMdd") & ".log", My.Computer.FileSystem.ReadAllBytes(_LokiPath & _Lokitiedosto), True)
+                Kill(_LokiPath & _Lokitiedosto)
                 Dim tiedostoNumero As Integer
                 tiedostoNumero = FreeFile()
                 ' Opening in Append mode recreates the deleted log as an empty file.
-                FileOpen(tiedostoNumero, _LokiPath & "EdiSend_virheet.log", OpenMode.Append, OpenAccess.Write, OpenShare.Shared)
+                FileOpen(tiedostoNumero, _LokiPath & _Lokitiedosto, OpenMode.Append, OpenAccess.Write, OpenShare.Shared)
                 FileClose(tiedostoNumero)
                 txtLoki.Text = ""
             Catch ex As System.IO.IOException

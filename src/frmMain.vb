@@ -242,7 +242,7 @@ Public Class frmMain
         Try
             fnro = FreeFile()
             ' Other processes are locked out of reading and writing while the entry is appended.
-            FileOpen(fnro, _LokiPath + "EdiSend_virheet.log", OpenMode.Append, OpenAccess.Write, OpenShare.LockRead Or OpenShare.LockWrite)
+            FileOpen(fnro, _LokiPath + _Lokitiedosto, OpenMode.Append, OpenAccess.Write, OpenShare.LockRead Or OpenShare.LockWrite)
             PrintLine(fnro, "************************* " + CStr(Now) + " *************************")
             PrintLine(fnro, "Virhe tiedostossa: " + f)
             PrintLine(fnro, "Virheilmoitus:")
@@ -276,7 +276,7 @@ Public Class frmMain
         lblStatus.ForeColor = Color.Green
         lblStatus.Text = "Ei virheitä"
         Try
-            Dim sr As IO.StreamReader = New IO.StreamReader(_LokiPath + "EdiSend_virheet.log", System.Text.Encoding.Default)
+            Dim sr As IO.StreamReader = New IO.StreamReader(_LokiPath + _Lokitiedosto, System.Text.Encoding.Default)
             Do
                 s = sr.ReadLine
                 ' The loop also runs once after the final Nothing, so an empty log yields just a
