@@ -2,7 +2,7 @@ Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     Public WithEvents TrayIcon As System.Windows.Forms.NotifyIcon
-    Dim Shown As Boolean
+    Dim WindowShown As Boolean
 
     Public Sub New()
         MyBase.New()
@@ -33,7 +33,7 @@ Public Class frmMain
 
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         TrayIcon = New NotifyIcon
-        Shown = True
+        WindowShown = True
         With TrayIcon
             .Visible = False
             .Icon = Me.Icon
@@ -298,9 +298,9 @@ Public Class frmMain
     End Sub
 
     Private Sub frmMain_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
-        ' Shown makes the move to the tray run only once, until mnuSuurenna restores the window.
-        If Shown And Me.WindowState = FormWindowState.Minimized Then
-            Shown = False
+        ' WindowShown makes the move to the tray run only once, until mnuSuurenna restores the window.
+        If WindowShown And Me.WindowState = FormWindowState.Minimized Then
+            WindowShown = False
             Me.ShowInTaskbar = False
             TrayIcon.Visible = True
         End If
@@ -316,7 +316,7 @@ Public Class frmMain
     Private Sub mnuSuurenna_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSuurenna.Click
         Me.WindowState = FormWindowState.Normal
         Me.ShowInTaskbar = True
-        Shown = True
+        WindowShown = True
         TrayIcon.Visible = False
     End Sub
 End Class
