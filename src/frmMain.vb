@@ -113,21 +113,21 @@ Public Class frmMain
     End Sub
 
     Private Function UploadFilesToRemoteUrl(ByVal url As String, ByVal INfile As String) As Boolean
-        Dim boundaryString1 As String = "-------------------------" & DateTime.Now.Ticks.ToString("x")
-        Dim boundaryString2 As String = "--" & boundaryString1
+        Dim boundaryString As String = "-------------------------" & DateTime.Now.Ticks.ToString("x")
+        Dim boundaryDelimiter As String = "--" & boundaryString
 
         ' Starts with CRLF because the preceding field value does not end in one.
-        Dim boundaryRequest As Byte() = System.Text.Encoding.ASCII.GetBytes(vbCrLf & boundaryString2 & vbCrLf)
-        Dim boundaryEnd As Byte() = System.Text.Encoding.ASCII.GetBytes(boundaryString2 & "--" & vbCrLf)
+        Dim boundaryRequest As Byte() = System.Text.Encoding.ASCII.GetBytes(vbCrLf & boundaryDelimiter & vbCrLf)
+        Dim boundaryEnd As Byte() = System.Text.Encoding.ASCII.GetBytes(boundaryDelimiter & "--" & vbCrLf)
 
         Dim loader As Net.HttpWebRequest = CType(Net.WebRequest.Create(url), Net.HttpWebRequest)
         loader.UserAgent = "Ixrolix"
-        loader.ContentType = "multipart/form-data; boundary=" & boundaryString1
+        loader.ContentType = "multipart/form-data; boundary=" & boundaryString
         loader.Method = "POST"
         loader.KeepAlive = True
         loader.Headers.Add("Accept-Encoding", "gzip, deflate")
-        Dim PakkelistaStream As System.IO.Stream
-        PakkelistaStream = New System.IO.MemoryStream()
+        Dim PostDataStream As System.IO.Stream
+        PostDataStream = New System.IO.MemoryStream()
 
         Dim numFiles As Integer = 0
         Dim dataString As String
@@ -136,19 +136,19 @@ Public Class frmMain
 
         ' Write boundaries and data to the stream.
         'username
-        dataString = boundaryString2 & vbCrLf & "Content-Disposition: form-data; name=""uc""" & vbCrLf & vbCrLf & _KTunnus
+        dataString = boundaryDelimiter & vbCrLf & "Content-Disposition: form-data; name=""uc""" & vbCrLf & vbCrLf & _KTunnus
         dataBytes = System.Text.Encoding.UTF8.GetBytes(dataString)
-        PakkelistaStream.Write(dataBytes, 0, dataBytes.Length)
+        PostDataStream.Write(dataBytes, 0, dataBytes.Length)
         'password
-        dataString = vbCrLf & boundaryString2 & vbCrLf & "Content-Disposition: form-data; name=""pw""" & vbCrLf & vbCrLf & _Salasana
+        dataString = vbCrLf & boundaryDelimiter & vbCrLf & "Content-Disposition: form-data; name=""pw""" & vbCrLf & vbCrLf & _Salasana
         dataBytes = System.Text.Encoding.UTF8.GetBytes(dataString)
-        PakkelistaStream.Write(dataBytes, 0, dataBytes.Length)
+        PostDataStream.Write(dataBytes, 0, dataBytes.Length)
         'file type = 1
-        dataString = vbCrLf & boundaryString2 & vbCrLf & "Content-Disposition: form-data; name=""kk""" & vbCrLf & vbCrLf & "1"
+        dataString = vbCrLf & boundaryDelimiter & vbCrLf & "Content-Disposition: form-data; name=""kk""" & vbCrLf & vbCrLf & "1"
         dataBytes = System.Text.Encoding.UTF8.GetBytes(dataString)
-        PakkelistaStream.Write(dataBytes, 0, dataBytes.Length)
+        PostDataStream.Write(dataBytes, 0, dataBytes.Length)
 
-        PakkelistaStream.Write(boundaryRequest, 0, boundaryRequest.Length)
+        PostDataStream.Write(boundaryRequest, 0, boundaryRequest.Length)
         '
         ' Write the headers for the file to the stream.
         '
@@ -157,7 +157,7 @@ Public Class frmMain
         ' Part headers are encoded in the system ANSI code page, matching how the file body is
         ' read and written.
         dataBytes = System.Text.Encoding.Default.GetBytes(dataString)
-        PakkelistaStream.Write(dataBytes, 0, dataBytes.Length)
+        PostDataStream.Write(dataBytes, 0, dataBytes.Length)
         '
         ' Write the file contents to the stream.
         '
@@ -170,19 +170,19 @@ Public Class frmMain
             dataString &= vbCrLf
 
             dataBytes = System.Text.Encoding.Default.GetBytes(dataString)
-            PakkelistaStream.Write(dataBytes, 0, dataBytes.Length)
+            PostDataStream.Write(dataBytes, 0, dataBytes.Length)
             dataString = svStreamReader.ReadLine
         End While
         svStreamReader.Close()
         '
         ' Write the closing boundary to the stream.
         '
-        PakkelistaStream.Write(boundaryEnd, 0, boundaryEnd.Length)
+        PostDataStream.Write(boundaryEnd, 0, boundaryEnd.Length)
         '
         ' Get the total number of bytes to be written 
         ' to the request request stream.
         '
-        loader.ContentLength = PakkelistaStream.Length
+        loader.ContentLength = PostDataStream.Length
 
         'lähetä
         Dim myWebResponse As Net.WebResponse
@@ -192,11 +192,11 @@ Public Class frmMain
         Try
             Dim LoaderStream As System.IO.Stream = loader.GetRequestStream()
 
-            PakkelistaStream.Position = 0
+            PostDataStream.Position = 0
             ' VB array bounds are inclusive, so Length - 1 gives exactly Length bytes.
-            Dim arrB(PakkelistaStream.Length - 1) As Byte
-            PakkelistaStream.Read(arrB, 0, arrB.Length)
-            PakkelistaStream.Close()
+            Dim arrB(PostDataStream.Length - 1) As Byte
+            PostDataStream.Read(arrB, 0, arrB.Length)
+            PostDataStream.Close()
 
             LoaderStream.Write(arrB, 0, arrB.Length)
             LoaderStream.Close()
