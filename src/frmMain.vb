@@ -129,7 +129,6 @@ Public Class frmMain
         Dim PostDataStream As System.IO.Stream
         PostDataStream = New System.IO.MemoryStream()
 
-        Dim numFiles As Integer = 0
         Dim dataString As String
         Dim Virhe As Boolean = False
         Dim dataBytes As Byte()
