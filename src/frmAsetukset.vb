@@ -70,10 +70,10 @@ Public Class frmAsetukset
     End Sub
     Private Sub vieAsetukset()
         Dim dsAsetukset As New DataSet
-        Dim [byVal]() As Byte
+        Dim salasanaTavut() As Byte
         Dim strScrambled As String
-        [byVal] = System.Text.Encoding.Default.GetBytes(Me.txtSalasana.Text)
-        strScrambled = scramble([byVal])
+        salasanaTavut = System.Text.Encoding.Default.GetBytes(Me.txtSalasana.Text)
+        strScrambled = scramble(salasanaTavut)
 
         Try
             Dim file As Integer
